@@ -169,9 +169,9 @@ Public Class mKdV_app
         If paramV < 15 Then
             ' Example: vBar 51, kBar 125 and the 400x400 scale in range 2 give
             ' "img13V5.5k1.25.png".
-            imgString = Application.StartupPath & "\img\img" & paramString & vString & kString & ".png"
+            imgString = Application.StartupPath & "/img/img" & paramString & vString & kString & ".png"
         Else
-            imgString = Application.StartupPath & "\img\img" & paramString & "error.png"
+            imgString = Application.StartupPath & "/img/img" & paramString & "error.png"
         End If
 
         ' sweepT_Tick has no branch for range 3, so both sweeps are blocked there. Otherwise each
