@@ -368,20 +368,20 @@ Public Class mKdV_app
             ' The upper bounds of Next are exclusive, so 41 to 80 and 74 to 99 stay inside range
             ' 0.
             vBar.Value = rand1.Next(41, 81)
-            kBar.Value = rand1.Next(74, 100)
             vBar_Scroll(vBar, e)
+            kBar.Value = rand1.Next(74, 100)
             kBar_Scroll(kBar, e)
         ElseIf rand1.Next(3) = 1 Then
             ' 0 to 39 with k from 1 to 66 stays inside range 1.
             vBar.Value = rand1.Next(40)
-            kBar.Value = rand1.Next(1, 67)
             vBar_Scroll(vBar, e)
+            kBar.Value = rand1.Next(1, 67)
             kBar_Scroll(kBar, e)
         Else
             vBar.Value = rand1.Next(41, 81)
+            vBar_Scroll(vBar, e)
             ' k from 101 to 200 stays inside range 2.
             kBar.Value = rand1.Next(101, 201)
-            vBar_Scroll(vBar, e)
             kBar_Scroll(kBar, e)
         End If
 
