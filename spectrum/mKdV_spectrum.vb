@@ -49,18 +49,19 @@ Public Module mKdV_spectrum
 
     ' The eigenvalues lambda of lambda W = d/dy[(V - 6U^2) W - W''] about U(y) = a k cn(a y; k),
     ' a = sqrt(V / (2k^2 - 1)), by Hill's method: 2 modes + 1 Fourier modes for each of mus Floquet
-    ' exponents mu in (-pi/T, pi/T]. mus is odd to keep mu off 0, where the zero eigenvalue is defective and round-off
-    ' would move it off the imaginary axis.
+    ' exponents mu in (-pi/T, pi/T]. mus is odd to keep mu off 0, where the zero eigenvalue is
+    ' defective and round-off would move it off the imaginary axis.
     Public Function Spectrum(v As Double, k As Double) As List(Of Complex)
         Const modes = 20, samples = 256, mus = 151
         Dim a = Math.Sqrt(v / (2 * k * k - 1))
         ' U^2 has period 2K(k) / a for k < 1; for k > 1, cn(z; k) = dn(k z; 1/k), so U^2 has
         ' period 2K(1/k) / (a k).
         Dim m = If(k < 1, k, 1 / k), stretch = If(k < 1, 1, k)
-        Dim T = Math.PI / (Landen(m)(0).Last * a * stretch)
+        Dim seq = Landen(m)
+        Dim T = Math.PI / (seq(0).Last * a * stretch)
         Dim f(samples - 1) As Double
         For s = 0 To samples - 1
-            Dim sn = JacobiSn(a * stretch * T * s / samples, m)
+            Dim sn = JacobiSn(a * stretch * T * s / samples, seq)
             ' cn^2 = 1 - sn^2 and dn^2 = 1 - m^2 sn^2: no quotient, so nothing is 0/0 at the quarter period.
             Dim u1Squared = If(k < 1, k * k * (1 - sn * sn), k * k - sn * sn)
             f(s) = v - 6 * a * a * u1Squared
@@ -97,9 +98,9 @@ Public Module mKdV_spectrum
         Return {aList, cList}
     End Function
 
-    ' sn(u; m) by the arithmetic-geometric mean.
-    Function JacobiSn(u As Double, m As Double) As Double
-        Dim seq = Landen(m), aList = seq(0), cList = seq(1)
+    ' sn(u; m) by the arithmetic-geometric mean, from the Landen sequence of m.
+    Function JacobiSn(u As Double, seq As List(Of Double)()) As Double
+        Dim aList = seq(0), cList = seq(1)
         Dim last = cList.Count - 1
         Dim phi = 2 ^ last * aList(last) * u
         For n = last To 1 Step -1
