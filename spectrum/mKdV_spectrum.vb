@@ -37,8 +37,9 @@ Public Module mKdV_spectrum
             Dim v As Decimal = (vBar - 40) / 2
             For Each scaleF In scaleFs
                 ' Named as UpdateImage names it, e.g. "img13V5.5k1.25.png".
-                Dim picture = Path.Combine(folder, "img" & (5 * rangeF + scaleF).ToString("00") & "V" & v.ToString &
-                                        If(vBar Mod 2 = 0, ".0", "") & "k" & k.ToString & If(kBar = 200, ".0", "") & ".png")
+                Dim picture = Path.Combine(folder, "img" & (5 * rangeF + scaleF).ToString("00") & "V" &
+                                        v.ToString(Globalization.CultureInfo.InvariantCulture) & If(vBar Mod 2 = 0, ".0", "") & "k" &
+                                        k.ToString(Globalization.CultureInfo.InvariantCulture) & If(kBar = 200, ".0", "") & ".png")
                 If File.Exists(picture) Then Continue For
                 If lambdas1 Is Nothing Then lambdas1 = Spectrum(2 * k * k - 1, k)
                 Dim a3 = Math.Pow(v / (2 * k * k - 1), 1.5)

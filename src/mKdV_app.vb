@@ -52,10 +52,10 @@ Public Class mKdV_app
         If vBar.Value Mod 2 = 0 Then
             ' Whole values get ".0" so the name matches the image files, e.g. vBar 50 gives "5.0"
             ' and vBar 30 gives "-5.0".
-            vString_ = v_.ToString & ".0"
+            vString_ = v_.ToString(Globalization.CultureInfo.InvariantCulture) & ".0"
             vLab.Text = "V = " & vString_
         Else
-            vString_ = v_.ToString
+            vString_ = v_.ToString(Globalization.CultureInfo.InvariantCulture)
             vLab.Text = "V = " & vString_
         End If
 
@@ -70,10 +70,10 @@ Public Class mKdV_app
 
         ' Only 1 and 2 gain ".0"; k = 0 stays "0".
         If kBar.Value = 100 Or kBar.Value = 200 Then
-            kString_ = k_.ToString & ".0"
+            kString_ = k_.ToString(Globalization.CultureInfo.InvariantCulture) & ".0"
             kLab.Text = "k = " & kString_
         Else
-            kString_ = k_.ToString
+            kString_ = k_.ToString(Globalization.CultureInfo.InvariantCulture)
             kLab.Text = "k = " & kString_
         End If
 
@@ -184,8 +184,11 @@ Public Class mKdV_app
             vSweep.Enabled = (sweepingk = randOn)
         End If
 
-        ' Image.FromFile throws if no file exists for the current name.
+        ' Image.FromFile throws if no file exists for the current name. The picture it replaces is
+        ' disposed, which also frees its file.
+        Dim oldImage = imgBox.Image
         imgBox.Image = Image.FromFile(imgString)
+        If oldImage IsNot Nothing Then oldImage.Dispose()
 
     End Sub
 

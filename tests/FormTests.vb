@@ -98,6 +98,17 @@ Public Class FormTests
         SetBar("vBar", 60)
         AssertColours(Color.LimeGreen, Color.Red)
         AssertShows("img15error.png")
+        ' A culture that writes a decimal comma still gives the point of the pictures' names.
+        Dim culture = Globalization.CultureInfo.CurrentCulture
+        Globalization.CultureInfo.CurrentCulture = New Globalization.CultureInfo("de-DE")
+        Try
+            SetBar("kBar", 50)
+            SetBar("vBar", 31)
+            Assert.Equal("V = -4.5", form.Controls("vLab").Text)
+            AssertShows("img05V-4.5k0.5.png")
+        Finally
+            Globalization.CultureInfo.CurrentCulture = culture
+        End Try
     End Sub
 
     <Fact>
