@@ -8,28 +8,28 @@ Public Class mKdV_app
     Dim sweepUp, sweepingV, sweepingk, randOn As Boolean
     Dim rand1 As Random
 
-    Private Sub RadioButton1_CheckedChanged(sender As Object, e As EventArgs) Handles Scale10x10.CheckedChanged
+    Private Sub Scale10x10_CheckedChanged(sender As Object, e As EventArgs) Handles Scale10x10.CheckedChanged
 
         ' scaleF is 0 to 4 for the five scales and is the units digit of paramV.
         scaleF = 0
         UpdateImage()
     End Sub
 
-    Private Sub RadioButton2_CheckedChanged(sender As Object, e As EventArgs) Handles Scale20x20.CheckedChanged
+    Private Sub Scale20x20_CheckedChanged(sender As Object, e As EventArgs) Handles Scale20x20.CheckedChanged
 
         scaleF = 1
         UpdateImage()
 
     End Sub
 
-    Private Sub RadioButton3_CheckedChanged(sender As Object, e As EventArgs) Handles Scale40x40.CheckedChanged
+    Private Sub Scale40x40_CheckedChanged(sender As Object, e As EventArgs) Handles Scale40x40.CheckedChanged
 
         scaleF = 2
         UpdateImage()
 
     End Sub
 
-    Private Sub RadioButton4_CheckedChanged(sender As Object, e As EventArgs) _
+    Private Sub Scale400x400_CheckedChanged(sender As Object, e As EventArgs) _
         Handles Scale400x400.CheckedChanged
 
         scaleF = 3
@@ -37,7 +37,7 @@ Public Class mKdV_app
 
     End Sub
 
-    Private Sub RadioButton5_CheckedChanged(sender As Object, e As EventArgs) _
+    Private Sub Scale4000x4000_CheckedChanged(sender As Object, e As EventArgs) _
         Handles Scale4000x4000.CheckedChanged
 
         scaleF = 4
@@ -235,7 +235,7 @@ Public Class mKdV_app
         End If
 
     End Sub
-    Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub mKdV_app_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         Me.Size = New Size(screenWidth, screenHeight)
         ' Half the screen width at a 640:480 aspect, e.g. a 1920 screen gives 960 x 720.
